@@ -135,6 +135,7 @@ namespace Connect_C
 		private System.Windows.Forms.ToolStripMenuItem usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem1;
 		private System.Windows.Forms.ToolStripMenuItem fechaComprovanteNaoFiscalVinculadoToolStripMenuItem;
+		private System.Windows.Forms.ToolStripMenuItem iniciaModoTEFToolStripMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem finalizaModoTEFToolStripMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem  segundaViaNaoFiscalVinculadoMFDToolStripMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem reimpressaoNaoFiscalVinculadoMFDToolStripMenuItem;
@@ -306,6 +307,7 @@ namespace Connect_C
             this.usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem1 = new System.Windows.Forms.ToolStripMenuItem();
             this.fechaComprovanteNaoFiscalVinculadoToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
+            this.iniciaModoTEFToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.finalizaModoTEFToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.segundaViaNaoFiscalVinculadoMFDToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.reimpressaoNaoFiscalVinculadoMFDToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
@@ -1276,6 +1278,7 @@ namespace Connect_C
             // TEFMenuItem
             // 
             this.TEFMenuItem.DropDownItems.AddRange(new System.Windows.Forms.ToolStripItem[] {
+            this.iniciaModoTEFToolStripMenuItem,
             this.abreComprovanteNaoFiscalVinculadoToolStripMenuItem,
             this.abreComprovanteNaoFiscalVinculadoMFDToolStripMenuItem,
             this.usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem,
@@ -1328,6 +1331,13 @@ namespace Connect_C
             this.fechaComprovanteNaoFiscalVinculadoToolStripMenuItem.Size = new System.Drawing.Size(284, 22);
             this.fechaComprovanteNaoFiscalVinculadoToolStripMenuItem.Text = "FechaComprovanteNaoFiscalVinculado";
             this.fechaComprovanteNaoFiscalVinculadoToolStripMenuItem.Click += new System.EventHandler(this.fechaComprovanteNaoFiscalVinculadoToolStripMenuItem_Click);
+            // 
+            // iniciaModoTEFToolStripMenuItem
+            // 
+            this.iniciaModoTEFToolStripMenuItem.Name = "iniciaModoTEFToolStripMenuItem";
+            this.iniciaModoTEFToolStripMenuItem.Size = new System.Drawing.Size(284, 22);
+            this.iniciaModoTEFToolStripMenuItem.Text = "IniciaModoTEF";
+            this.iniciaModoTEFToolStripMenuItem.Click += new System.EventHandler(this.iniciaModoTEFToolStripMenuItem_Click);
             // 
             // finalizaModoTEFToolStripMenuItem
             // 

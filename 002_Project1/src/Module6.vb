@@ -2,13 +2,13 @@ Imports Microsoft.VisualBasic.Compatibility
 
 Module Module6
 
-    Private Declare Function ECF_VersaoDll Lib "CONVECF.DLL" (ByRef Versao As String) As Integer
+    Private Declare Function ECF_VersaoDll Lib "CONVECF.DLL" (ByVal Versao As String) As Integer
 
-    Private Declare Function ECF_VersaoFirmwareMFD Lib "CONVECF.DLL" (ByRef Firmware As String) As Integer
+    Private Declare Function ECF_VersaoFirmwareMFD Lib "CONVECF.DLL" (ByVal Firmware As String) As Integer
 
-    Private Declare Function ECF_NumeroSerieMFD Lib "CONVECF.DLL" (ByRef NumSerie As String) As Integer
+    Private Declare Function ECF_NumeroSerieMFD Lib "CONVECF.DLL" (ByVal NumSerie As String) As Integer
 
-    Private Declare Function ECF_NumeroSerieMemoriaMFD Lib "CONVECF.DLL" (ByRef NumeroSerieMFD As String) As Integer
+    Private Declare Function ECF_NumeroSerieMemoriaMFD Lib "CONVECF.DLL" (ByVal NumeroSerieMFD As String) As Integer
 
     Public Function VersaoDll()
         Dim Retorno
