@@ -54,7 +54,10 @@ namespace Connect_C.Tests
 			ToolStripMenuItem item = null;
 			foreach (string legenda in legendas)
 			{
-				item = itens.OfType<ToolStripMenuItem>().Single(i => i.Text == legenda);
+				// "Legenda#2" is the second item of that caption in its menu.
+				string[] partes = legenda.Split('#');
+				int n = partes.Length > 1 ? int.Parse(partes[1]) - 1 : 0;
+				item = itens.OfType<ToolStripMenuItem>().Where(i => i.Text == partes[0]).ElementAt(n);
 				itens = item.DropDownItems;
 			}
 			return item;

@@ -406,6 +406,7 @@ static void segmento(FILE *out, int por, int a, int b)
 			dentro = k >= a && k <= b;
 		}
 		if (dentro) fputs(l, out);
+		if (!strncmp(l, "-----", 5)) dentro = 0;   /* a document ends at its rule */
 	}
 	fclose(f);
 }
@@ -419,7 +420,7 @@ static int reimprime(int coo, const char *titulo)
 	rewind(t);
 	imprime("%s", titulo);
 	if ((f = arquivo(FITA, "a"))) {
-		while (fgets(l, sizeof l, t)) fputs(l, f);
+		while (fgets(l, sizeof l, t)) fprintf(f, "| %s", l);   /* marked, so a copy is not read as a document */
 		fclose(f);
 	}
 	fclose(t);
@@ -1071,8 +1072,8 @@ int ECF_NomeiaRelatorioGerencialMFD(const char *ind, const char *nome)
 	int i = indice(ind);
 	ini();
 	LIVRE;
-	if (i < 0 || !texto_ok(nome, 17)) PARAM;
-	strcpy(E.rel[i - 1].nome, nome);
+	if (i < 0 || !texto_ok(nome, MAXTEXTO)) PARAM;
+	snprintf(E.rel[i - 1].nome, sizeof E.rel[i - 1].nome, "%.17s", nome);   /* the table holds 17 characters */
 	return fim(1);
 }
 
