@@ -388,6 +388,7 @@ static int fecha_venda(const char *msg)
 		E.forma[v->pag[i].forma].total += v->pag[i].valor;
 		if (E.doc == CF) E.forma[v->pag[i].forma].ultimo += v->pag[i].valor;
 	}
+	E.forma[0].total -= v->pago - t;   /* the change leaves in Dinheiro */
 	if (msg && *msg) imprime("%s", msg);
 	fecha_doc();
 	return 1;
