@@ -5,7 +5,7 @@ Public Class Form1
     Friend List1 As ListBox
 
     Public Sub New()
-        Dim Menu1 As New MenuStrip()
+        Dim Menu1 As New MenuStrip With {.LayoutStyle = ToolStripLayoutStyle.Flow}
         Dim M As ToolStripMenuItem
         List1 = New ListBox With {.Name = "List1", .Dock = DockStyle.Fill, .IntegralHeight = False}
 
