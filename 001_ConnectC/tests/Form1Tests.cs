@@ -250,24 +250,13 @@ namespace Connect_C.Tests
 		{
 			Assert.Equal(new[] { "Impressora Ligada" }, Click(Status, "Verifica Impressora"));
 			Assert.Equal(new[] { "Impressora Térmica" }, Click(Status, "Verifica Tipo ECF"));
-			Click(Status, "Versao Firmware");
-			Assert.Equal("0106", Mensagem);
-			Click(Status, "Numero Serie");
-			Assert.Equal("SW0612000000042", Mensagem);
-			Click(Status, "Numero Serie MFD");
-			Assert.Equal("SW0612000000042MFD01", Mensagem);
-			Click(Status, "Versão FirmwareMFD");
-			Assert.Equal("010600", Mensagem);
-			Click(Status, "Versão dll");
-			Assert.Equal("1.0.0.0  ", Mensagem);
-			Click(Status, "VerificarPortaVelocidade");
-			Assert.Equal("Porta COM : [ 1 ] Velocidade : [ 115200]", Mensagem);
-			Click(Status, "StatusCupomFiscal");
-			Assert.Equal("00", Mensagem);
-			Click(Status, "StatusRelatorioGerencial");
-			Assert.Equal("000", Mensagem);
-			Click(Status, "Verifica Z Pendente");
-			Assert.Equal("000", Mensagem);
+			foreach (var (item, valor) in new[] { ("Versao Firmware", "0106"), ("Numero Serie", "SW0612000000042"), ("Numero Serie MFD", "SW0612000000042MFD01"),
+				("Versão FirmwareMFD", "010600"), ("Versão dll", "1.0.0.0  "), ("VerificarPortaVelocidade", "Porta COM : [ 1 ] Velocidade : [ 115200]"),
+				("StatusCupomFiscal", "00"), ("StatusRelatorioGerencial", "000"), ("Verifica Z Pendente", "000") })
+			{
+				Assert.Empty(Click(Status, item));
+				Assert.Equal(valor, Mensagem);
+			}
 		}
 
 		[Fact]

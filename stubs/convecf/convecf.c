@@ -443,33 +443,29 @@ static void lmf(FILE *out, int por, int a, int b)
 	}
 }
 
+static void lmf_na_fita(int por, int a, int b)
+{
+	FILE *f = arquivo(FITA, "a");
+	if (f) { lmf(f, por, a, b); fclose(f); }
+}
+
 static int lmf_fita(int por, int a, int b, const char *titulo)
 {
-	FILE *f;
 	if (!a || !b || a > b) PARAM;
 	LIVRE;
 	abre_doc(OUTRO, titulo);
-	if ((f = arquivo(FITA, "a"))) { lmf(f, por, a, b); fclose(f); }
+	lmf_na_fita(por, a, b);
 	fecha_doc();
 	return fim(1);
 }
 
-static int lmf_arquivo(const char *nome, int por, int a, int b)
+/* Writes what escreve (lmf or segmento) gives for the range into the named file. */
+static int grava(const char *nome, void (*escreve)(FILE *, int, int, int), int por, int a, int b)
 {
 	FILE *f;
 	if (!texto_ok(nome, 200) || a < 0 || b < a) PARAM;
 	if (!(f = arquivo(nome, "w"))) return erro(-4, 0, 8);
-	lmf(f, por, a, b);
-	fclose(f);
-	return fim(1);
-}
-
-static int mfd_arquivo(const char *nome, int por, int a, int b)
-{
-	FILE *f;
-	if (!texto_ok(nome, 200) || a < 0 || b < a) PARAM;
-	if (!(f = arquivo(nome, "w"))) return erro(-4, 0, 8);
-	segmento(f, por, a, b);
+	escreve(f, por, a, b);
 	fclose(f);
 	return fim(1);
 }
@@ -951,7 +947,7 @@ int ECF_ReducaoZ(const char *data, const char *hora)
 	r->acr = E.acr;
 	for (i = 0; i < E.naliq; i++) { r->aliq[i] = E.aliq[i].total; E.aliq[i].total = 0; }
 	E.nred++;
-	{ FILE *f = arquivo(FITA, "a"); if (f) { lmf(f, 0, r->crz, r->crz); fclose(f); } }
+	lmf_na_fita(0, r->crz, r->crz);
 	for (i = 0; i < E.nforma; i++) E.forma[i].total = 0;
 	for (i = 0; i < NTOT; i++) E.tot[i].total = 0;
 	E.venda = E.canc = E.desc = E.acr = E.sangria = E.suprimento = 0;
@@ -967,17 +963,17 @@ int ECF_LeituraMemoriaFiscalSerialData(const char *a, const char *b)
 {
 	ini();
 	if (!data_de(a) || !data_de(b)) PARAM;
-	return lmf_arquivo("LeituraMemoriaFiscal.txt", 1, data_de(a), data_de(b));
+	return grava("LeituraMemoriaFiscal.txt", lmf, 1, data_de(a), data_de(b));
 }
 
-int ECF_DownloadMF(const char *arq) { ini(); return lmf_arquivo(arq, 0, 0, 9999); }
+int ECF_DownloadMF(const char *arq) { ini(); return grava(arq, lmf, 0, 0, 9999); }
 
 int ECF_DownloadMFD(const char *arq, const char *tipo, const char *a, const char *b, const char *usuario)
 {
 	ini();
-	if (tipo && !strcmp(tipo, "0")) return mfd_arquivo(arq, 0, 0, 999999);
-	if (tipo && !strcmp(tipo, "1")) return mfd_arquivo(arq, 1, data_de(a) ? data_de(a) : -1, data_de(b));
-	if (tipo && !strcmp(tipo, "2")) return mfd_arquivo(arq, 0, inteiro(a), inteiro(b));
+	if (tipo && !strcmp(tipo, "0")) return grava(arq, segmento, 0, 0, 999999);
+	if (tipo && !strcmp(tipo, "1")) return grava(arq, segmento, 1, data_de(a) ? data_de(a) : -1, data_de(b));
+	if (tipo && !strcmp(tipo, "2")) return grava(arq, segmento, 0, inteiro(a), inteiro(b));
 	PARAM;
 }
 
@@ -987,8 +983,8 @@ int ECF_CapturaDocumentos(const char *tipo, const char *a, const char *b, const 
 	int t = inteiro(tipo), por_data = t == 1 || t == 6;
 	int x = por_data ? (data_de(a) ? data_de(a) : -1) : inteiro(a), y = por_data ? data_de(b) : inteiro(b);
 	ini();
-	if (t == 1 || t == 2) return lmf_arquivo(arq, t == 1, x, y);
-	if (t == 5 || t == 6) return mfd_arquivo(arq, t == 6, x, y);
+	if (t == 1 || t == 2) return grava(arq, lmf, t == 1, x, y);
+	if (t == 5 || t == 6) return grava(arq, segmento, t == 6, x, y);
 	PARAM;
 }
 
@@ -999,7 +995,7 @@ static int mapa(void)
 	LIVRE;
 	if (!E.nred) return erro(-1, 4, 0);
 	abre_doc(OUTRO, "MAPA RESUMO");
-	{ FILE *f = arquivo(FITA, "a"); if (f) { lmf(f, 0, r->crz, r->crz); fclose(f); } }
+	lmf_na_fita(0, r->crz, r->crz);
 	imprime("VENDA LIQUIDA:%s", rs(r->venda - r->canc - r->desc + r->acr));
 	fecha_doc();
 	return fim(1);
