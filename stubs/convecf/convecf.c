@@ -589,8 +589,9 @@ int ECF_IniciaFechamentoCupom(const char *ad, const char *tipo, const char *v)
 
 static int pagamento(const char *nome, const char *v)
 {
-	int f = forma(nome);
+	int f;
 	ini();
+	f = forma(nome);
 	if (E.doc != CF && E.doc != NF) return erro(-1, E.doc ? 2 : 1, 0);
 	if (f < 0) return erro(-2, 0, 4);
 	return fim(paga(f, valor(v, 2, 2)));
@@ -610,8 +611,9 @@ int ECF_TerminaFechamentoCupom(const char *msg)
 int ECF_FechaCupom(const char *nome, const char *ad, const char *tipo, const char *vad, const char *vpago, const char *msg)
 {
 	money x, pago = valor(vpago, 2, 2);
-	int f = forma(nome);
+	int f;
 	ini();
+	f = forma(nome);
 	EXIGE(CF);
 	if (E.fase || soma(&E.cp, 0) <= 0) FASE;
 	if (f < 0) return erro(-2, 0, 4);
@@ -717,8 +719,9 @@ int ECF_FechaRecebimentoNaoFiscalMFD(const char *msg)
 int ECF_RecebimentoNaoFiscal(const char *ind, const char *v, const char *nome)
 {
 	money x = valor(v, 2, 2);
-	int i = indice(ind), f = forma(nome);
+	int i = indice(ind), f;
 	ini();
+	f = forma(nome);
 	LIVRE;
 	if (i < 0 || x <= 0) PARAM;
 	if (f < 0) return erro(-2, 0, 4);
@@ -837,7 +840,7 @@ int ECF_ReimpressaoNaoFiscalVinculadoMFD(void) { return vinculado("REIMPRESSAO")
 
 int ECF_EstornoNaoFiscalVinculadoMFD(const char *cpf, const char *nome, const char *endereco)
 {
-	int coo = E.ult_doc_coo;
+	int coo;
 	ini();
 	LIVRE;
 	if (E.ult_doc != CCD) return erro(-1, 1, 0);
@@ -925,9 +928,12 @@ int ECF_ImprimeConfiguracoesImpressora(void)
 
 int ECF_ReducaoZ(const char *data, const char *hora)
 {
-	struct reducao *r = &E.red[E.nred];
-	int d = data && *data ? data_de(data) : hoje(), h = hora && *hora ? hora_de(hora) : 0, i;
+	struct reducao *r;
+	int d, h, i;
 	ini();
+	r = &E.red[E.nred];
+	d = data && *data ? data_de(data) : hoje();
+	h = hora && *hora ? hora_de(hora) : 0;
 	LIVRE;
 	if (!d || h < 0) PARAM;
 	if (E.nred >= NRED) return erro(-1, 8, 0);
@@ -990,8 +996,9 @@ int ECF_CapturaDocumentos(const char *tipo, const char *a, const char *b, const 
 
 static int mapa(void)
 {
-	struct reducao *r = &E.red[E.nred - 1];
+	struct reducao *r;
 	ini();
+	r = &E.red[E.nred ? E.nred - 1 : 0];
 	LIVRE;
 	if (!E.nred) return erro(-1, 4, 0);
 	abre_doc(OUTRO, "MAPA RESUMO");
@@ -1045,8 +1052,9 @@ int ECF_ProgramaAliquota(const char *v, int iss)
 
 int ECF_ProgramaFormaPagamentoMFD(const char *nome, const char *vinc)
 {
-	int f = forma(nome);
+	int f;
 	ini();
+	f = forma(nome);
 	LIVRE;
 	if (!texto_ok(nome, 16) || !vinc || (strcmp(vinc, "0") && strcmp(vinc, "1"))) PARAM;
 	if (f < 0 && E.nforma >= NFORMA) return erro(-1, 8, 0);
@@ -1238,8 +1246,9 @@ int ECF_ContadorFitaDetalheMFD(char *b)
 int ECF_PercentualLivreMFD(char *b)
 {
 	char t[32];
-	long long p = (MFD_BYTES - fita_bytes()) * 10000 / MFD_BYTES;
+	long long p;
 	ini();
+	p = (MFD_BYTES - fita_bytes()) * 10000 / MFD_BYTES;
 	snprintf(t, sizeof t, "%03lld,%02lld", p / 100, p % 100);
 	poe(b, t);
 	return fim(1);
@@ -1270,8 +1279,9 @@ int ECF_InicioFimGTsMFD(char *a, char *b) { ini(); num(a, E.gt_dia); num(b, E.gt
 
 int ECF_ValorFormaPagamentoMFD(const char *nome, char *b)
 {
-	int f = forma(nome);
+	int f;
 	ini();
+	f = forma(nome);
 	if (f < 0) return erro(-2, 0, 4);
 	num(b, E.forma[f].total);
 	return fim(1);
@@ -1313,9 +1323,10 @@ LISTA(ECF_VerificaTotalizadoresParciaisMFD, NALIQ + 3, "%014lld", i < NALIQ ? E.
 
 int ECF_DadosUltimaReducao(char *b)
 {
-	struct reducao *r = &E.red[E.nred ? E.nred - 1 : 0];
+	struct reducao *r;
 	int i;
 	ini();
+	r = &E.red[E.nred ? E.nred - 1 : 0];
 	if (!E.nred) { poe(b, ""); return fim(1); }
 	nl = 0;
 	lst[0] = 0;
