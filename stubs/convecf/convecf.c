@@ -241,9 +241,9 @@ static void lista(const char *fmt, ...)
 
 static const char *rs(money v)   /* an amount for the tape: 1234,56 */
 {
-	static char b[4][32];
+	static char b[8][32];      /* room for the amounts of one printed line */
 	static int i;
-	i = (i + 1) % 4;
+	i = (i + 1) % 8;
 	snprintf(b[i], sizeof b[i], "%s%lld,%02lld", v < 0 ? "-" : "", llabs(v) / 100, llabs(v) % 100);
 	return b[i];
 }
