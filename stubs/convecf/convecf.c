@@ -636,7 +636,6 @@ int ECF_CancelaCupom(void)
 		fecha_doc();
 	} else if (E.doc == NF) {
 		E.nfcanc++;
-		E.nf.cancelado = 1;
 		imprime("COMPROVANTE NAO FISCAL CANCELADO");
 		fecha_doc();
 	} else if (!E.doc && E.ult_doc == CF && E.ult_doc_coo == E.cp.coo && !E.cp.cancelado) {
@@ -878,7 +877,9 @@ int ECF_TEF_ImprimirResposta(const char *arq, const char *nome, const char *trav
 int ECF_TEF_ImprimirRespostaCartao(const char *arq, const char *nome, const char *travar, const char *v)
 {
 	money x = valor(v, 2, 2);
-	return x <= 0 ? (ini(), erro(-2, 0, 1)) : resposta(arq, nome, x);
+	if (x > 0) return resposta(arq, nome, x);
+	ini();
+	PARAM;
 }
 
 int ECF_TEF_EsperarArquivo(const char *arq, const char *tempo, const char *travar)
