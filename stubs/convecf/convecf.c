@@ -123,12 +123,14 @@ static int erro(int r, int st1, int st2) { return fim(falha(r, st1, st2)); }
 #define LIVRE if (E.doc) return erro(-1, 2, 0)
 #define EXIGE(t) if (E.doc != (t)) return erro(-1, E.doc ? 2 : 1, 0)
 
-static FILE *arquivo(const char *nome, const char *modo)
+static const char *caminho(const char *nome)   /* a file in the tape folder */
 {
-	char p[600];
+	static char p[600];
 	snprintf(p, sizeof p, "%s%s%s", E.pasta, *E.pasta ? "/" : "", nome);
-	return fopen(p, modo);
+	return p;
 }
+
+static FILE *arquivo(const char *nome, const char *modo) { return fopen(caminho(nome), modo); }
 
 static void imprime(const char *fmt, ...)
 {
@@ -472,10 +474,8 @@ static int grava(const char *nome, void (*escreve)(FILE *, int, int, int), int p
 
 static long long fita_bytes(void)
 {
-	char p[600];
 	struct stat s;
-	snprintf(p, sizeof p, "%s%s%s", E.pasta, *E.pasta ? "/" : "", FITA);
-	return stat(p, &s) ? 0 : (long long)s.st_size;
+	return stat(caminho(FITA), &s) ? 0 : (long long)s.st_size;
 }
 
 /* ---- serial port and identity ---- */
@@ -1302,19 +1302,11 @@ int ECF_ValorTotalizadorNaoFiscalMFD(const char *nome, char *b)
 	return fim(1);
 }
 
-int ECF_RetornoAliquotas(char *b)
-{
-	int i;
-	ini();
-	nl = 0;
-	lst[0] = 0;
-	for (i = 0; i < E.naliq; i++) lista("%04d", E.aliq[i].valor);
-	poe(b, lst);
-	return fim(1);
-}
+/* A comma list of n entries, entry i formatted from slot i. */
+#define LISTA(nome, n, ...) int nome(char *b) { int i; ini(); nl = 0; lst[0] = 0; for (i = 0; i < n; i++) lista(__VA_ARGS__); poe(b, lst); return fim(1); }
+LISTA(ECF_RetornoAliquotas, E.naliq, "%04d", E.aliq[i].valor)
 
 /* The lists below give every slot of the table, so that position n is index n. */
-#define LISTA(nome, n, ...) int nome(char *b) { int i; ini(); nl = 0; lst[0] = 0; for (i = 0; i < n; i++) lista(__VA_ARGS__); poe(b, lst); return fim(1); }
 LISTA(ECF_VerificaTotalizadoresNaoFiscaisMFD, NTOT, "%-19.19s", E.tot[i].nome)
 LISTA(ECF_ContadoresTotalizadoresNaoFiscaisMFD, NTOT, "%04d", E.tot[i].cont)
 LISTA(ECF_VerificaRecebimentoNaoFiscalMFD, NTOT, "%-19.19s%014lld", E.tot[i].nome, E.tot[i].total)
