@@ -106,7 +106,7 @@ namespace BRASATOR
 		[DllImport(Dll)] public static extern int ECF_GrandeTotal(StringBuilder GrandeTotal);
 		[DllImport(Dll)] public static extern int ECF_DataMovimento(StringBuilder Data);
 		[DllImport(Dll)] public static extern int ECF_DataMovimentoUltimaReducaoMFD(StringBuilder Data);
-		[DllImport(Dll)] public static extern int ECF_RetornaIndiceComprovanteNaoFiscal(string Indice);
+		[DllImport(Dll)] public static extern int ECF_RetornaIndiceComprovanteNaoFiscal(StringBuilder Indice);
 
 		// Gaveta e inicialização
 		[DllImport(Dll)] public static extern int ECF_AcionaGaveta();

@@ -616,13 +616,13 @@ namespace Connect_C
             this.DownloadMFDMenuItem.Name = "DownloadMFDMenuItem";
             this.DownloadMFDMenuItem.Size = new System.Drawing.Size(153, 22);
             this.DownloadMFDMenuItem.Text = "DownloadMFD";
-            this.DownloadMFDMenuItem.Click += new System.EventHandler(this.DownloadMFDMenuItem_Click);
             // 
             // DownloadDataMenuItem
             // 
             this.DownloadDataMenuItem.Name = "DownloadDataMenuItem";
             this.DownloadDataMenuItem.Size = new System.Drawing.Size(130, 22);
             this.DownloadDataMenuItem.Text = "Data";
+            this.DownloadDataMenuItem.Click += new System.EventHandler(this.completaToolStripMenuItem_Click);
             // 
             // DownloadCOOMenuItem
             // 
@@ -636,7 +636,7 @@ namespace Connect_C
             this.completaToolStripMenuItem.Name = "completaToolStripMenuItem";
             this.completaToolStripMenuItem.Size = new System.Drawing.Size(130, 22);
             this.completaToolStripMenuItem.Text = "Completa";
-            this.completaToolStripMenuItem.Click += new System.EventHandler(this.completaToolStripMenuItem_Click);
+            this.completaToolStripMenuItem.Click += new System.EventHandler(this.DownloadMFDMenuItem_Click);
             // 
             // CapturaDocumentoMenuItem
             // 
@@ -1608,12 +1608,10 @@ namespace Connect_C
 
 		private void reduçãoZToolStripMenuItem_Click(object sender, System.EventArgs e)
 		{
-            // In these custom formats, '/' and ':' are replaced by the current culture's date and
-            // time separators, so the strings sent depend on the machine's regional settings. With
-            // '/' and ':' as separators they read like 21/12/2006 and 14:05:09. HH is the 24-hour
-            // clock.
-            string dataAtual = DateTime.Now.ToString("dd/MM/yyyy");
-            string horaAtual = DateTime.Now.ToString("HH:mm:ss");
+            // With the invariant culture the separators stay '/' and ':' whatever the machine's
+            // regional settings, as in 21/12/2006 and 14:05:09. HH is the 24-hour clock.
+            string dataAtual = DateTime.Now.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture);
+            string horaAtual = DateTime.Now.ToString("HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture);
             IRetorno = BRASATOR.ECFSWEDA.ECF_ReducaoZ(dataAtual, horaAtual);   
             BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
             BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();
@@ -1711,9 +1709,8 @@ namespace Connect_C
 		
 		private void DownloadMFDMenuItem_Click(object sender, System.EventArgs e)
 		{
-			// DownloadMFDMenuItem also owns the Data, COO and Completa submenu, yet its own Click
-			// is wired to this handler. Clicking the parent item itself therefore starts this
-			// download.
+			// Wired to the Completa item of the DownloadMFD submenu; its Data item runs
+			// completaToolStripMenuItem_Click.
 			IRetorno = BRASATOR.ECFSWEDA.ECF_DownloadMFD("DownloadMFD Completa","0","000010","000020","BRASATOR INFORMATICA");
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
 			BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();
@@ -2142,7 +2139,7 @@ namespace Connect_C
 		private void leiauteChequeMenuItem_Click(object sender, System.EventArgs e)
 		{
 			string pVerificador = new string (' ',3); 
-			string pLeitura = new string (' ',63);
+			string pLeitura = "005055005020010005030005050060060065070010035003005013007009011";
 			
 			IRetorno = BRASATOR.ECFSWEDA.ECF_ProgramarLeiauteCheque("001",pLeitura);
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
@@ -2151,7 +2148,7 @@ namespace Connect_C
 		
 		private void ProgramarMoedaSingularMenuItem_Click(object sender, System.EventArgs e)
 		{
-			string pMoedaSingular = new string (' ',19);
+			string pMoedaSingular = "Real";
 			IRetorno = BRASATOR.ECFSWEDA.ECF_ProgramaMoedaSingular(pMoedaSingular);
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
 			BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();
@@ -2160,7 +2157,7 @@ namespace Connect_C
 		
 		private void ProgramarMoedaPluralMenuItem_Click(object sender, System.EventArgs e)
 		{
-			string pMoedaPlural  = new string (' ',22);			
+			string pMoedaPlural  = "Reais";			
 			IRetorno = BRASATOR.ECFSWEDA.ECF_ProgramaMoedaPlural(pMoedaPlural);
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
 			BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();
@@ -2304,12 +2301,11 @@ namespace Connect_C
 			}
 			catch (Exception EscreverionaTela)
 			{
-				// MessageBox.Show takes the text first and the caption second, so the fixed note
-				// becomes the body and the exception message becomes the title. 618 matches the
-				// MaxLength of txtTextoNaoFiscal. If the call throws, IRetorno keeps the value
-				// from the previous handler, and that value is what gets analysed next. The two
-				// handlers below behave the same way.
-				MessageBox.Show (@"String Maior que 618 Caracter", EscreverionaTela.Message);
+				// The exception's message is the body and the fixed note the title; 618 matches the
+				// MaxLength of txtTextoNaoFiscal. The call gave no return, so there is none to
+				// analyse. The two handlers below do the same.
+				MessageBox.Show (EscreverionaTela.Message, @"String Maior que 618 Caracter");
+				return;
 			}
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
 			BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();
@@ -2324,7 +2320,8 @@ namespace Connect_C
 			}
 			catch (Exception EscreverionaTela)
 			{
-				MessageBox.Show (@"String Maior que 618 Caracter", EscreverionaTela.Message);
+				MessageBox.Show (EscreverionaTela.Message, @"String Maior que 618 Caracter");
+				return;
 			}
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
 			BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();
@@ -2339,7 +2336,8 @@ namespace Connect_C
 			} 
 			catch (Exception EscreverionaTela)
 			{
-				MessageBox.Show (@"String Maior que 618 Caracter", EscreverionaTela.Message);
+				MessageBox.Show (EscreverionaTela.Message, @"String Maior que 618 Caracter");
+				return;
 			}
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
 			BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();
@@ -2509,10 +2507,11 @@ namespace Connect_C
 
 		private void retornaIndiceTotalizadoresToolStripMenuItem_Click(object sender, EventArgs e)
 		{
-			string buffer= new string (' ',2);
-			IRetorno = BRASATOR.ECFSWEDA.ECF_RetornaIndiceComprovanteNaoFiscal(buffer.ToString());
+			StringBuilder buffer= new StringBuilder ("  ");
+			IRetorno = BRASATOR.ECFSWEDA.ECF_RetornaIndiceComprovanteNaoFiscal(buffer);
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
 			BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();		
+			lblMensagem.Text = buffer.ToString();
 		}
 	}
 }

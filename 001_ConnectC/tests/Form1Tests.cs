@@ -232,11 +232,11 @@ namespace Connect_C.Tests
 			Click(CF, "&ReduçãoZ", "ReduçãoZ");
 			Assert.Empty(Click(Leituras, "&DownloadMF", "DownloadMF"));
 			Assert.StartsWith("CRZ:0001", Arquivo("Download Memoria Fiscal"));
-			Assert.Empty(Click(Leituras, "&DownloadMF", "DownloadMFD"));
+			Assert.Empty(Click(Leituras, "&DownloadMF", "DownloadMFD", "Completa"));
 			Assert.Contains("COO:000001", Arquivo("DownloadMFD Completa"));
 			Assert.Contains("COO:000002", Arquivo("DownloadMFD Completa"));
 			Assert.Empty(Click(Leituras, "&DownloadMF", "DownloadMFD", "COO"));
-			Assert.Empty(Click(Leituras, "&DownloadMF", "DownloadMFD", "Completa"));
+			Assert.Empty(Click(Leituras, "&DownloadMF", "DownloadMFD", "Data"));
 			Assert.Equal("", Arquivo("Download Por COO ") + Arquivo("Download Por Data"));
 			Assert.Empty(Click(Leituras, "&CapturaDocumentos", "Completa"));
 			Assert.Empty(Click(Leituras, "&CapturaDocumentos", "COO"));
@@ -359,9 +359,10 @@ namespace Connect_C.Tests
 			Click(cheque, "VerificaCheque");
 			Assert.Equal("3 Cheque posicionado3", Mensagem);
 			Assert.Empty(Click(cheque, "ImprimeCopiaCheque"));
-			Assert.Contains("CHEQUE BANCO 001 VALOR 50,00", Fita);
-			Assert.Contains("PAGUE-SE A Brasator São Paulo, 21/12/2006 Fim Imprime Cheque", Fita);
+			Assert.Contains("CHEQUE BANCO 001 VALOR 50,00 Reais PAGUE-SE A Brasator São Paulo, 21/12/2006 Fim Imprime Cheque", Fita);
 			Assert.Contains("COPIA: CHEQUE BANCO 001", Fita);
+			Click(Leituras, "Leitura Parametros");
+			Assert.Contains("MOEDA:Real/Reais", Fita);
 		}
 
 		[Fact]

@@ -1125,11 +1125,12 @@ int ECF_ProgramaTruncamento(void) { ini(); LIVRE; E.trunca = 1; return fim(1); }
 int ECF_AcionaGaveta(void) { ini(); E.gaveta = 1; return fim(1); }
 int ECF_VerificaEstadoGaveta(int *fechada) { ini(); *fechada = !E.gaveta; return fim(1); }
 
+/* A layout is the digits of the fields' positions on the bank's cheque form. */
 int ECF_ProgramarLeiauteCheque(const char *banco, const char *leiaute)
 {
 	int i, livre = -1, b = inteiro(banco);
 	ini();
-	if (b < 0 || strlen(banco) != 3 || !texto_ok(leiaute, 127)) PARAM;
+	if (b < 0 || strlen(banco) != 3 || !texto_ok(leiaute, 127) || strspn(leiaute, "0123456789") != strlen(leiaute)) PARAM;
 	for (i = 9; i >= 0; i--) if (!*E.cheque[i].banco || !strcmp(E.cheque[i].banco, banco)) livre = i;
 	if (livre < 0) return erro(-1, 8, 0);
 	strcpy(E.cheque[livre].banco, banco);
