@@ -45,7 +45,7 @@ namespace BRASATOR
 
 		// Relatório gerencial
 		[DllImport(Dll)] public static extern int ECF_AbreRelatorioGerencial();
-		[DllImport(Dll, EntryPoint = "ECF_AbreRelatorioGerencialMFD")] public static extern int ECF_AbreRelatorioGerencialMDF(string Indice);
+		[DllImport(Dll)] public static extern int ECF_AbreRelatorioGerencialMFD(string Indice);
 		[DllImport(Dll)] public static extern int ECF_EnviarTextoCNF(string Texto);
 		[DllImport(Dll)] public static extern int ECF_RelatorioGerencial(string Texto);
 		[DllImport(Dll)] public static extern int ECF_UsaRelatorioGerencialMFD(string Texto);

@@ -19,12 +19,12 @@ namespace Connect_C
 		private System.Windows.Forms.MenuStrip menuStrip1;
 		private System.Windows.Forms.ToolStripMenuItem CupomFiscalMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem abrirCupomMenu;
-		private System.Windows.Forms.ToolStripMenuItem venderItemToolStripMenuItem;
+		private System.Windows.Forms.ToolStripMenuItem vender10ItemToolStripMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem CancelarCupomMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem TotalizarCupomMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem FechamentoCupomMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem fechaCupomMenuItem1;
-		private System.Windows.Forms.ToolStripMenuItem CancelaItemAteriorMenuItem;
+		private System.Windows.Forms.ToolStripMenuItem CancelaItemAnteriorMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem leiturasToolStripMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem leituraXMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem leituraParametrosMenuItem;
@@ -91,7 +91,7 @@ namespace Connect_C
 		private System.Windows.Forms.ToolStripMenuItem nomeiaToolStripMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem inicializaToolStripMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem pathRegistryToolStripMenuItem;
-		private System.Windows.Forms.ToolStripMenuItem RegitryDefaultMenuItem;
+		private System.Windows.Forms.ToolStripMenuItem RegistryDefaultMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem ChequeImprimeMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem leiauteChequeMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem ProgramarMoedaSingularMenuItem;
@@ -102,9 +102,9 @@ namespace Connect_C
 		private System.Windows.Forms.ToolStripMenuItem IncluiCidadeFavorecidoMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem VerificarPortaVelocidadeMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem AbrePortaSerialMenuItem;
-		private System.Windows.Forms.ToolStripMenuItem ProgramarArredondamentoMenuStripm;
-		private System.Windows.Forms.ToolStripMenuItem ProgramarTrucamentoMenuItem;
-		private System.Windows.Forms.ToolStripMenuItem cumpomToolStripMenuItem;
+		private System.Windows.Forms.ToolStripMenuItem ProgramarArredondamentoMenuItem;
+		private System.Windows.Forms.ToolStripMenuItem ProgramarTruncamentoMenuItem;
+		private System.Windows.Forms.ToolStripMenuItem comprovantesNaoFiscalToolStripMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem SuprimentoToolStripMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem SangriaToolStripMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem FundoDeCaixaToolStripMenuItem;
@@ -132,8 +132,8 @@ namespace Connect_C
 		private System.Windows.Forms.ToolStripMenuItem TEFMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem abreComprovanteNaoFiscalVinculadoToolStripMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem abreComprovanteNaoFiscalVinculadoMFDToolStripMenuItem;
+		private System.Windows.Forms.ToolStripMenuItem usaComprovanteNaoFiscalVinculadoToolStripMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem;
-		private System.Windows.Forms.ToolStripMenuItem usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem1;
 		private System.Windows.Forms.ToolStripMenuItem fechaComprovanteNaoFiscalVinculadoToolStripMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem iniciaModoTEFToolStripMenuItem;
 		private System.Windows.Forms.ToolStripMenuItem finalizaModoTEFToolStripMenuItem;
@@ -153,7 +153,7 @@ namespace Connect_C
         private System.Windows.Forms.ToolStripMenuItem verificaZPendenteMenuItem;
         private System.Windows.Forms.ToolStripMenuItem iniciaToolStripMenuItem;
         private System.Windows.Forms.ToolStripMenuItem retornaIndiceTotalizadoresToolStripMenuItem;
-        private System.Windows.Forms.ToolStripMenuItem VenderItemMenuItem1;
+        private System.Windows.Forms.ToolStripMenuItem VenderItemMenuItem;
 		/// <summary>
 		/// Holds the return code of the most recent ECF_ call. All handlers share it and each one
 		/// overwrites it, so it only ever holds the latest result.
@@ -186,7 +186,7 @@ namespace Connect_C
             this.menuStrip1 = new System.Windows.Forms.MenuStrip();
             this.CupomFiscalMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.abrirCupomMenu = new System.Windows.Forms.ToolStripMenuItem();
-            this.VenderItemMenuItem1 = new System.Windows.Forms.ToolStripMenuItem();
+            this.VenderItemMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.CancelarCupomMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.CancelaItemGenericoMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.TotalizarCupomMenuItem = new System.Windows.Forms.ToolStripMenuItem();
@@ -197,7 +197,7 @@ namespace Connect_C
             this.fechaCupomMenuItem1 = new System.Windows.Forms.ToolStripMenuItem();
             this.efetuaFormaPagamentoMFDToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.fecharCupomParaToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
-            this.CancelaItemAteriorMenuItem = new System.Windows.Forms.ToolStripMenuItem();
+            this.CancelaItemAnteriorMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.cupomAdicionalToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.AumentaDescriçãoItemMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.ReduçãoZMenuItem = new System.Windows.Forms.ToolStripMenuItem();
@@ -207,7 +207,7 @@ namespace Connect_C
             this.AbrePortaSerialMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.iniciaToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.FechaPortaSerialMenuItem = new System.Windows.Forms.ToolStripMenuItem();
-            this.venderItemToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
+            this.vender10ItemToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.leiturasToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.leituraXMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.leituraParametrosMenuItem = new System.Windows.Forms.ToolStripMenuItem();
@@ -251,8 +251,8 @@ namespace Connect_C
             this.NomeiaRelatorioGerencialMFDMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.ProgramarOperadorMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.ProgramaZautoMenuItem = new System.Windows.Forms.ToolStripMenuItem();
-            this.ProgramarArredondamentoMenuStripm = new System.Windows.Forms.ToolStripMenuItem();
-            this.ProgramarTrucamentoMenuItem = new System.Windows.Forms.ToolStripMenuItem();
+            this.ProgramarArredondamentoMenuItem = new System.Windows.Forms.ToolStripMenuItem();
+            this.ProgramarTruncamentoMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.funçõesSintegraToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.relatorioTipo60ToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.relatorioTipo60MestreToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
@@ -275,7 +275,7 @@ namespace Connect_C
             this.retornaIndiceTotalizadoresToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.inicializaToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.pathRegistryToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
-            this.RegitryDefaultMenuItem = new System.Windows.Forms.ToolStripMenuItem();
+            this.RegistryDefaultMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.ChequeImprimeMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.leiauteChequeMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.ProgramarMoedaSingularMenuItem = new System.Windows.Forms.ToolStripMenuItem();
@@ -284,7 +284,7 @@ namespace Connect_C
             this.imprimeChequeToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.imprimeCopiaChequeToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.IncluiCidadeFavorecidoMenuItem = new System.Windows.Forms.ToolStripMenuItem();
-            this.cumpomToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
+            this.comprovantesNaoFiscalToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.SuprimentoToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.SangriaToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.FundoDeCaixaToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
@@ -304,8 +304,8 @@ namespace Connect_C
             this.TEFMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.abreComprovanteNaoFiscalVinculadoToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.abreComprovanteNaoFiscalVinculadoMFDToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
+            this.usaComprovanteNaoFiscalVinculadoToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
-            this.usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem1 = new System.Windows.Forms.ToolStripMenuItem();
             this.fechaComprovanteNaoFiscalVinculadoToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.iniciaModoTEFToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.finalizaModoTEFToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
@@ -336,7 +336,7 @@ namespace Connect_C
             this.impressoraToolStripMenuItem,
             this.inicializaToolStripMenuItem,
             this.ChequeImprimeMenuItem,
-            this.cumpomToolStripMenuItem,
+            this.comprovantesNaoFiscalToolStripMenuItem,
             this.TEFMenuItem});
             this.menuStrip1.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.Flow;
             this.menuStrip1.Location = new System.Drawing.Point(0, 0);
@@ -354,12 +354,12 @@ namespace Connect_C
             // 
             this.CupomFiscalMenuItem.DropDownItems.AddRange(new System.Windows.Forms.ToolStripItem[] {
             this.abrirCupomMenu,
-            this.VenderItemMenuItem1,
+            this.VenderItemMenuItem,
             this.CancelarCupomMenuItem,
             this.CancelaItemGenericoMenuItem,
             this.TotalizarCupomMenuItem,
             this.FechamentoCupomMenuItem,
-            this.CancelaItemAteriorMenuItem,
+            this.CancelaItemAnteriorMenuItem,
             this.cupomAdicionalToolStripMenuItem,
             this.AumentaDescriçãoItemMenuItem,
             this.ReduçãoZMenuItem,
@@ -367,7 +367,7 @@ namespace Connect_C
             this.AbrePortaSerialMenuItem,
             this.iniciaToolStripMenuItem,
             this.FechaPortaSerialMenuItem,
-            this.venderItemToolStripMenuItem});
+            this.vender10ItemToolStripMenuItem});
             this.CupomFiscalMenuItem.Name = "CupomFiscalMenuItem";
             this.CupomFiscalMenuItem.Size = new System.Drawing.Size(81, 17);
             this.CupomFiscalMenuItem.Text = "&Cupom Fiscal";
@@ -379,12 +379,12 @@ namespace Connect_C
             this.abrirCupomMenu.Text = "Abrir Cupom";
             this.abrirCupomMenu.Click += new System.EventHandler(this.abrirCupomMenu_Click);
             // 
-            // VenderItemMenuItem1
+            // VenderItemMenuItem
             // 
-            this.VenderItemMenuItem1.Name = "VenderItemMenuItem1";
-            this.VenderItemMenuItem1.Size = new System.Drawing.Size(202, 22);
-            this.VenderItemMenuItem1.Text = "Vender Item";
-            this.VenderItemMenuItem1.Click += new System.EventHandler(this.VenderItemMenuItem1_Click);
+            this.VenderItemMenuItem.Name = "VenderItemMenuItem";
+            this.VenderItemMenuItem.Size = new System.Drawing.Size(202, 22);
+            this.VenderItemMenuItem.Text = "Vender Item";
+            this.VenderItemMenuItem.Click += new System.EventHandler(this.VenderItemMenuItem_Click);
             // 
             // CancelarCupomMenuItem
             // 
@@ -462,12 +462,12 @@ namespace Connect_C
             this.fecharCupomParaToolStripMenuItem.Text = "Fechar e Emitir TEF";
             this.fecharCupomParaToolStripMenuItem.Click += new System.EventHandler(this.fecharCupomParaToolStripMenuItem_Click);
             // 
-            // CancelaItemAteriorMenuItem
+            // CancelaItemAnteriorMenuItem
             // 
-            this.CancelaItemAteriorMenuItem.Name = "CancelaItemAteriorMenuItem";
-            this.CancelaItemAteriorMenuItem.Size = new System.Drawing.Size(202, 22);
-            this.CancelaItemAteriorMenuItem.Text = "Cancela Item Anterior";
-            this.CancelaItemAteriorMenuItem.Click += new System.EventHandler(this.CancelaItemAteriorMenuItem_Click);
+            this.CancelaItemAnteriorMenuItem.Name = "CancelaItemAnteriorMenuItem";
+            this.CancelaItemAnteriorMenuItem.Size = new System.Drawing.Size(202, 22);
+            this.CancelaItemAnteriorMenuItem.Text = "Cancela Item Anterior";
+            this.CancelaItemAnteriorMenuItem.Click += new System.EventHandler(this.CancelaItemAnteriorMenuItem_Click);
             // 
             // cupomAdicionalToolStripMenuItem
             // 
@@ -533,14 +533,14 @@ namespace Connect_C
             this.FechaPortaSerialMenuItem.Text = "FechaPortaSerial";
             this.FechaPortaSerialMenuItem.Click += new System.EventHandler(this.FechaPortaSerialMenuItem_Click);
             // 
-            // venderItemToolStripMenuItem
+            // vender10ItemToolStripMenuItem
             // 
-            this.venderItemToolStripMenuItem.Checked = true;
-            this.venderItemToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked;
-            this.venderItemToolStripMenuItem.Name = "venderItemToolStripMenuItem";
-            this.venderItemToolStripMenuItem.Size = new System.Drawing.Size(202, 22);
-            this.venderItemToolStripMenuItem.Text = "Vender 10  Item";
-            this.venderItemToolStripMenuItem.Click += new System.EventHandler(this.venderItemToolStripMenuItem_Click);
+            this.vender10ItemToolStripMenuItem.Checked = true;
+            this.vender10ItemToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked;
+            this.vender10ItemToolStripMenuItem.Name = "vender10ItemToolStripMenuItem";
+            this.vender10ItemToolStripMenuItem.Size = new System.Drawing.Size(202, 22);
+            this.vender10ItemToolStripMenuItem.Text = "Vender 10  Item";
+            this.vender10ItemToolStripMenuItem.Click += new System.EventHandler(this.vender10ItemToolStripMenuItem_Click);
             // 
             // leiturasToolStripMenuItem
             // 
@@ -622,7 +622,7 @@ namespace Connect_C
             this.DownloadDataMenuItem.Name = "DownloadDataMenuItem";
             this.DownloadDataMenuItem.Size = new System.Drawing.Size(130, 22);
             this.DownloadDataMenuItem.Text = "Data";
-            this.DownloadDataMenuItem.Click += new System.EventHandler(this.completaToolStripMenuItem_Click);
+            this.DownloadDataMenuItem.Click += new System.EventHandler(this.DownloadDataMenuItem_Click);
             // 
             // DownloadCOOMenuItem
             // 
@@ -636,7 +636,7 @@ namespace Connect_C
             this.completaToolStripMenuItem.Name = "completaToolStripMenuItem";
             this.completaToolStripMenuItem.Size = new System.Drawing.Size(130, 22);
             this.completaToolStripMenuItem.Text = "Completa";
-            this.completaToolStripMenuItem.Click += new System.EventHandler(this.DownloadMFDMenuItem_Click);
+            this.completaToolStripMenuItem.Click += new System.EventHandler(this.completaToolStripMenuItem_Click);
             // 
             // CapturaDocumentoMenuItem
             // 
@@ -799,8 +799,8 @@ namespace Connect_C
             this.NomeiaRelatorioGerencialMFDMenuItem,
             this.ProgramarOperadorMenuItem,
             this.ProgramaZautoMenuItem,
-            this.ProgramarArredondamentoMenuStripm,
-            this.ProgramarTrucamentoMenuItem});
+            this.ProgramarArredondamentoMenuItem,
+            this.ProgramarTruncamentoMenuItem});
             this.parametrizaçãoECFToolStripMenuItem.Name = "parametrizaçãoECFToolStripMenuItem";
             this.parametrizaçãoECFToolStripMenuItem.Size = new System.Drawing.Size(115, 17);
             this.parametrizaçãoECFToolStripMenuItem.Text = "&Parametrização ECF";
@@ -882,19 +882,19 @@ namespace Connect_C
             this.ProgramaZautoMenuItem.Text = "Programa Zauto";
             this.ProgramaZautoMenuItem.Click += new System.EventHandler(this.ProgramaZautoMenuItem_Click);
             // 
-            // ProgramarArredondamentoMenuStripm
+            // ProgramarArredondamentoMenuItem
             // 
-            this.ProgramarArredondamentoMenuStripm.Name = "ProgramarArredondamentoMenuStripm";
-            this.ProgramarArredondamentoMenuStripm.Size = new System.Drawing.Size(267, 22);
-            this.ProgramarArredondamentoMenuStripm.Text = "ProgramarArredondamento";
-            this.ProgramarArredondamentoMenuStripm.Click += new System.EventHandler(this.ProgramarArredondamentoMenuStripm_Click);
+            this.ProgramarArredondamentoMenuItem.Name = "ProgramarArredondamentoMenuItem";
+            this.ProgramarArredondamentoMenuItem.Size = new System.Drawing.Size(267, 22);
+            this.ProgramarArredondamentoMenuItem.Text = "ProgramarArredondamento";
+            this.ProgramarArredondamentoMenuItem.Click += new System.EventHandler(this.ProgramarArredondamentoMenuItem_Click);
             // 
-            // ProgramarTrucamentoMenuItem
+            // ProgramarTruncamentoMenuItem
             // 
-            this.ProgramarTrucamentoMenuItem.Name = "ProgramarTrucamentoMenuItem";
-            this.ProgramarTrucamentoMenuItem.Size = new System.Drawing.Size(267, 22);
-            this.ProgramarTrucamentoMenuItem.Text = "ProgramarTrucamento";
-            this.ProgramarTrucamentoMenuItem.Click += new System.EventHandler(this.ProgramarTrucamentoMenuItem_Click);
+            this.ProgramarTruncamentoMenuItem.Name = "ProgramarTruncamentoMenuItem";
+            this.ProgramarTruncamentoMenuItem.Size = new System.Drawing.Size(267, 22);
+            this.ProgramarTruncamentoMenuItem.Text = "ProgramarTrucamento";
+            this.ProgramarTruncamentoMenuItem.Click += new System.EventHandler(this.ProgramarTruncamentoMenuItem_Click);
             // 
             // funçõesSintegraToolStripMenuItem
             // 
@@ -1057,7 +1057,7 @@ namespace Connect_C
             // 
             this.inicializaToolStripMenuItem.DropDownItems.AddRange(new System.Windows.Forms.ToolStripItem[] {
             this.pathRegistryToolStripMenuItem,
-            this.RegitryDefaultMenuItem});
+            this.RegistryDefaultMenuItem});
             this.inicializaToolStripMenuItem.Name = "inicializaToolStripMenuItem";
             this.inicializaToolStripMenuItem.Size = new System.Drawing.Size(76, 17);
             this.inicializaToolStripMenuItem.Text = "&Inicialização";
@@ -1069,12 +1069,12 @@ namespace Connect_C
             this.pathRegistryToolStripMenuItem.Text = "PathMFD  Registry ";
             this.pathRegistryToolStripMenuItem.Click += new System.EventHandler(this.pathRegistryToolStripMenuItem_Click);
             // 
-            // RegitryDefaultMenuItem
+            // RegistryDefaultMenuItem
             // 
-            this.RegitryDefaultMenuItem.Name = "RegitryDefaultMenuItem";
-            this.RegitryDefaultMenuItem.Size = new System.Drawing.Size(177, 22);
-            this.RegitryDefaultMenuItem.Text = "Registry Default";
-            this.RegitryDefaultMenuItem.Click += new System.EventHandler(this.RegitryDefaultMenuItem_Click);
+            this.RegistryDefaultMenuItem.Name = "RegistryDefaultMenuItem";
+            this.RegistryDefaultMenuItem.Size = new System.Drawing.Size(177, 22);
+            this.RegistryDefaultMenuItem.Text = "Registry Default";
+            this.RegistryDefaultMenuItem.Click += new System.EventHandler(this.RegistryDefaultMenuItem_Click);
             // 
             // ChequeImprimeMenuItem
             // 
@@ -1139,9 +1139,9 @@ namespace Connect_C
             this.IncluiCidadeFavorecidoMenuItem.Text = "IncluiCidadeFavorecido";
             this.IncluiCidadeFavorecidoMenuItem.Click += new System.EventHandler(this.IncluiCidadeFavorecidoMenuItem_Click);
             // 
-            // cumpomToolStripMenuItem
+            // comprovantesNaoFiscalToolStripMenuItem
             // 
-            this.cumpomToolStripMenuItem.DropDownItems.AddRange(new System.Windows.Forms.ToolStripItem[] {
+            this.comprovantesNaoFiscalToolStripMenuItem.DropDownItems.AddRange(new System.Windows.Forms.ToolStripItem[] {
             this.SuprimentoToolStripMenuItem,
             this.SangriaToolStripMenuItem,
             this.FundoDeCaixaToolStripMenuItem,
@@ -1153,9 +1153,9 @@ namespace Connect_C
             this.relatorioGerencialToolStripMenuItem,
             this.usaRelatorioGerencialMDFToolStripMenuItem,
             this.fechaToolStripMenuItem});
-            this.cumpomToolStripMenuItem.Name = "cumpomToolStripMenuItem";
-            this.cumpomToolStripMenuItem.Size = new System.Drawing.Size(140, 17);
-            this.cumpomToolStripMenuItem.Text = "&Comprovantes Não Fiscal";
+            this.comprovantesNaoFiscalToolStripMenuItem.Name = "comprovantesNaoFiscalToolStripMenuItem";
+            this.comprovantesNaoFiscalToolStripMenuItem.Size = new System.Drawing.Size(140, 17);
+            this.comprovantesNaoFiscalToolStripMenuItem.Text = "&Comprovantes Não Fiscal";
             // 
             // SuprimentoToolStripMenuItem
             // 
@@ -1281,8 +1281,8 @@ namespace Connect_C
             this.iniciaModoTEFToolStripMenuItem,
             this.abreComprovanteNaoFiscalVinculadoToolStripMenuItem,
             this.abreComprovanteNaoFiscalVinculadoMFDToolStripMenuItem,
+            this.usaComprovanteNaoFiscalVinculadoToolStripMenuItem,
             this.usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem,
-            this.usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem1,
             this.fechaComprovanteNaoFiscalVinculadoToolStripMenuItem,
             this.finalizaModoTEFToolStripMenuItem,
             this.segundaViaNaoFiscalVinculadoMFDToolStripMenuItem,
@@ -1311,19 +1311,19 @@ namespace Connect_C
             this.abreComprovanteNaoFiscalVinculadoMFDToolStripMenuItem.Size = new System.Drawing.Size(284, 22);
             this.abreComprovanteNaoFiscalVinculadoMFDToolStripMenuItem.Text = "AbreComprovanteNaoFiscalVinculadoMFD";
             // 
+            // usaComprovanteNaoFiscalVinculadoToolStripMenuItem
+            // 
+            this.usaComprovanteNaoFiscalVinculadoToolStripMenuItem.Name = "usaComprovanteNaoFiscalVinculadoToolStripMenuItem";
+            this.usaComprovanteNaoFiscalVinculadoToolStripMenuItem.Size = new System.Drawing.Size(284, 22);
+            this.usaComprovanteNaoFiscalVinculadoToolStripMenuItem.Text = "UsaComprovanteNaoFiscalVinculadoTEF";
+            this.usaComprovanteNaoFiscalVinculadoToolStripMenuItem.Click += new System.EventHandler(this.usaComprovanteNaoFiscalVinculadoToolStripMenuItem_Click);
+            // 
             // usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem
             // 
             this.usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem.Name = "usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem";
             this.usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem.Size = new System.Drawing.Size(284, 22);
             this.usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem.Text = "UsaComprovanteNaoFiscalVinculadoTEF";
             this.usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem.Click += new System.EventHandler(this.usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem_Click);
-            // 
-            // usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem1
-            // 
-            this.usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem1.Name = "usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem1";
-            this.usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem1.Size = new System.Drawing.Size(284, 22);
-            this.usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem1.Text = "UsaComprovanteNaoFiscalVinculadoTEF";
-            this.usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem1.Click += new System.EventHandler(this.usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem1_Click);
             // 
             // fechaComprovanteNaoFiscalVinculadoToolStripMenuItem
             // 
@@ -1506,10 +1506,10 @@ namespace Connect_C
 			BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();
 		}
 		
-		private void VenderItemMenuItem1_Click(object sender, System.EventArgs e)
+		private void VenderItemMenuItem_Click(object sender, System.EventArgs e)
 		{
 			// Expects a coupon already opened with abrirCupomMenu_Click, which is the order
-			// venderItemToolStripMenuItem_Click follows in one go. Analisa runs after the two
+			// vender10ItemToolStripMenuItem_Click follows in one go. Analisa runs after the two
 			// standard checks.
 			IRetorno = BRASATOR.ECFSWEDA.ECF_VendeItem("001","Leite", "1200", "I", "2", 2, "2,00", "%", "0000");
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
@@ -1517,7 +1517,7 @@ namespace Connect_C
 			BRASATOR.ECFSWEDA.Analisa ();
 		}
 		
-		private void venderItemToolStripMenuItem_Click(object sender, System.EventArgs e)
+		private void vender10ItemToolStripMenuItem_Click(object sender, System.EventArgs e)
 		{
 			// Runs a whole sale in one click: open the coupon, sell ten identical items, record
 			// one "Dinheiro" payment of 100,00, then send the closing message. Each call
@@ -1599,7 +1599,7 @@ namespace Connect_C
 			BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();
 		}
 	
-		private void CancelaItemAteriorMenuItem_Click(object sender, System.EventArgs e)
+		private void CancelaItemAnteriorMenuItem_Click(object sender, System.EventArgs e)
 		{
 			IRetorno = BRASATOR.ECFSWEDA.ECF_CancelaItemAnterior();
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
@@ -1707,16 +1707,14 @@ namespace Connect_C
 			BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();
 		}
 		
-		private void DownloadMFDMenuItem_Click(object sender, System.EventArgs e)
+		private void completaToolStripMenuItem_Click(object sender, System.EventArgs e)
 		{
-			// Wired to the Completa item of the DownloadMFD submenu; its Data item runs
-			// completaToolStripMenuItem_Click.
 			IRetorno = BRASATOR.ECFSWEDA.ECF_DownloadMFD("DownloadMFD Completa","0","000010","000020","BRASATOR INFORMATICA");
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
 			BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();
 		}
 		
-		private void completaToolStripMenuItem_Click(object sender, System.EventArgs e)
+		private void DownloadDataMenuItem_Click(object sender, System.EventArgs e)
 		{
 			IRetorno = BRASATOR.ECFSWEDA.ECF_DownloadMFD("Download Por Data","1","20/11/2006","04/12/2006","BRASATOR INFORMATICA");
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
@@ -1967,13 +1965,13 @@ namespace Connect_C
 			BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();
 		}
 		
-		private void ProgramarArredondamentoMenuStripm_Click(object sender, System.EventArgs e)
+		private void ProgramarArredondamentoMenuItem_Click(object sender, System.EventArgs e)
 		{
 			IRetorno = BRASATOR.ECFSWEDA.ECF_ProgramaArredondamento();
 			BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();
 		}
 		
-		private void ProgramarTrucamentoMenuItem_Click(object sender, System.EventArgs e)
+		private void ProgramarTruncamentoMenuItem_Click(object sender, System.EventArgs e)
 		{
 			IRetorno = BRASATOR.ECFSWEDA.ECF_ProgramaTruncamento();
 			BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();
@@ -2053,11 +2051,11 @@ namespace Connect_C
 		
 		private void IntervencaoMenuItem_Click(object sender, System.EventArgs e)
 		{
-			StringBuilder sNumIntervecoes = new StringBuilder ("    ");
-			IRetorno = BRASATOR.ECFSWEDA.ECF_NumeroIntervencoes(sNumIntervecoes);
+			StringBuilder sNumIntervencoes = new StringBuilder ("    ");
+			IRetorno = BRASATOR.ECFSWEDA.ECF_NumeroIntervencoes(sNumIntervencoes);
 		    BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
 		    BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();
-			lblMensagem.Text = sNumIntervecoes.ToString();	
+			lblMensagem.Text = sNumIntervencoes.ToString();	
 
 		}
 		
@@ -2128,7 +2126,7 @@ namespace Connect_C
 			form2.Show(); 			
 		}
 		
-		private void RegitryDefaultMenuItem_Click(object sender, System.EventArgs e)
+		private void RegistryDefaultMenuItem_Click(object sender, System.EventArgs e)
 		{
 			
 			IRetorno = BRASATOR.ECFSWEDA.ECF_Registry_Default();
@@ -2286,7 +2284,7 @@ namespace Connect_C
 		private void AbreRelatorioGerencialMDFMenuItem_Click(object sender, System.EventArgs e)
 		{
 			txtTextoNaoFiscal.Visible = true;
-			IRetorno = BRASATOR.ECFSWEDA.ECF_AbreRelatorioGerencialMDF("03" );
+			IRetorno = BRASATOR.ECFSWEDA.ECF_AbreRelatorioGerencialMFD("03" );
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
 			BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();			
 		}
@@ -2379,7 +2377,7 @@ namespace Connect_C
 			
 		}
 		
-		private void usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem_Click(object sender, System.EventArgs e)
+		private void usaComprovanteNaoFiscalVinculadoToolStripMenuItem_Click(object sender, System.EventArgs e)
 		{
 			txtTextoNaoFiscal.Visible = true;
 			string iTotal = txtTextoNaoFiscal.Text;
@@ -2391,7 +2389,7 @@ namespace Connect_C
 			{
 				// Only OverflowException is caught here. Any other exception leaves the handler
 				// before the analysis calls. The same applies in
-				// usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem1_Click.
+				// usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem_Click.
 				MessageBox.Show (@"String Maior que 618 Caracter", eUsaComprovanteNaoFiscalVinculado.Message);
 			}
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
@@ -2405,7 +2403,7 @@ namespace Connect_C
 			BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();
 		}
 		
-		private void usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem1_Click(object sender, System.EventArgs e)
+		private void usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem_Click(object sender, System.EventArgs e)
 		{
 			txtTextoNaoFiscal.Visible = true;
 			string iTotal = txtTextoNaoFiscal.Text;
