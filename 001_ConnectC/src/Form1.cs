@@ -2136,7 +2136,6 @@ namespace Connect_C
 	
 		private void leiauteChequeMenuItem_Click(object sender, System.EventArgs e)
 		{
-			string pVerificador = new string (' ',3); 
 			string pLeitura = "005055005020010005030005050060060065070010035003005013007009011";
 			
 			IRetorno = BRASATOR.ECFSWEDA.ECF_ProgramarLeiauteCheque("001",pLeitura);
@@ -2150,7 +2149,7 @@ namespace Connect_C
 			IRetorno = BRASATOR.ECFSWEDA.ECF_ProgramaMoedaSingular(pMoedaSingular);
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
 			BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();
-			lblMensagem.Text = pMoedaSingular.ToString();
+			lblMensagem.Text = pMoedaSingular;
 		}
 		
 		private void ProgramarMoedaPluralMenuItem_Click(object sender, System.EventArgs e)
@@ -2159,7 +2158,7 @@ namespace Connect_C
 			IRetorno = BRASATOR.ECFSWEDA.ECF_ProgramaMoedaPlural(pMoedaPlural);
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
 			BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();
-			lblMensagem.Text = pMoedaPlural.ToString();
+			lblMensagem.Text = pMoedaPlural;
 		}
 
 		private void verificaToolStripMenuItem_Click(object sender, System.EventArgs e)
@@ -2295,14 +2294,14 @@ namespace Connect_C
 			try
 			{
 				// The box content is sent as is, so an empty box sends an empty string.
-				IRetorno = BRASATOR.ECFSWEDA.ECF_EnviarTextoCNF(txtTextoNaoFiscal.Text.ToString());
+				IRetorno = BRASATOR.ECFSWEDA.ECF_EnviarTextoCNF(txtTextoNaoFiscal.Text);
 			}
-			catch (Exception EscreverionaTela)
+			catch (Exception eEnviarTextoCNF)
 			{
 				// The exception's message is the body and the fixed note the title; 618 matches the
 				// MaxLength of txtTextoNaoFiscal. The call gave no return, so there is none to
 				// analyse. The two handlers below do the same.
-				MessageBox.Show (EscreverionaTela.Message, @"String Maior que 618 Caracter");
+				MessageBox.Show (eEnviarTextoCNF.Message, @"String Maior que 618 Caracter");
 				return;
 			}
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
@@ -2314,11 +2313,11 @@ namespace Connect_C
 			txtTextoNaoFiscal.Visible = true;
 			try 
 			{
-				IRetorno = BRASATOR.ECFSWEDA.ECF_RelatorioGerencial(txtTextoNaoFiscal.Text.ToString ());
+				IRetorno = BRASATOR.ECFSWEDA.ECF_RelatorioGerencial(txtTextoNaoFiscal.Text);
 			}
-			catch (Exception EscreverionaTela)
+			catch (Exception eRelatorioGerencial)
 			{
-				MessageBox.Show (EscreverionaTela.Message, @"String Maior que 618 Caracter");
+				MessageBox.Show (eRelatorioGerencial.Message, @"String Maior que 618 Caracter");
 				return;
 			}
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
@@ -2330,11 +2329,11 @@ namespace Connect_C
 			txtTextoNaoFiscal.Visible = true;
 			try 
 			{
-				IRetorno = BRASATOR.ECFSWEDA.ECF_UsaRelatorioGerencialMFD (txtTextoNaoFiscal.Text.ToString ());
+				IRetorno = BRASATOR.ECFSWEDA.ECF_UsaRelatorioGerencialMFD (txtTextoNaoFiscal.Text);
 			} 
-			catch (Exception EscreverionaTela)
+			catch (Exception eUsaRelatorioGerencialMFD)
 			{
-				MessageBox.Show (EscreverionaTela.Message, @"String Maior que 618 Caracter");
+				MessageBox.Show (eUsaRelatorioGerencialMFD.Message, @"String Maior que 618 Caracter");
 				return;
 			}
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
@@ -2380,10 +2379,10 @@ namespace Connect_C
 		private void usaComprovanteNaoFiscalVinculadoToolStripMenuItem_Click(object sender, System.EventArgs e)
 		{
 			txtTextoNaoFiscal.Visible = true;
-			string iTotal = txtTextoNaoFiscal.Text;
+			string Texto = txtTextoNaoFiscal.Text;
 			try 
 			{
-				IRetorno = BRASATOR.ECFSWEDA.ECF_UsaComprovanteNaoFiscalVinculado (iTotal);
+				IRetorno = BRASATOR.ECFSWEDA.ECF_UsaComprovanteNaoFiscalVinculado (Texto);
 			} 
 			catch (OverflowException eUsaComprovanteNaoFiscalVinculado)
 			{
@@ -2406,14 +2405,14 @@ namespace Connect_C
 		private void usaComprovanteNaoFiscalVinculadoTEFToolStripMenuItem_Click(object sender, System.EventArgs e)
 		{
 			txtTextoNaoFiscal.Visible = true;
-			string iTotal = txtTextoNaoFiscal.Text;
+			string Texto = txtTextoNaoFiscal.Text;
 			try 
 			{
-                IRetorno = BRASATOR.ECFSWEDA.ECF_UsaComprovanteNaoFiscalVinculadoTEF(iTotal);
+                IRetorno = BRASATOR.ECFSWEDA.ECF_UsaComprovanteNaoFiscalVinculadoTEF(Texto);
 			} 
-			catch (OverflowException eUsaComprovanteNaoFiscalVinculadoMFD)
+			catch (OverflowException eUsaComprovanteNaoFiscalVinculadoTEF)
 			{
-				MessageBox.Show (@"String Maior que 618 Caracter", eUsaComprovanteNaoFiscalVinculadoMFD.Message);
+				MessageBox.Show (@"String Maior que 618 Caracter", eUsaComprovanteNaoFiscalVinculadoTEF.Message);
 			}
 			BRASATOR.ECFSWEDA.Analisa_Retorno_Dll(IRetorno);
 			BRASATOR.ECFSWEDA.Analisa_Retorno_ECF();
