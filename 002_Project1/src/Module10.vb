@@ -9,7 +9,7 @@ Module Module10
 	Acresc = Space(14)
 	Status = ECF_Acrescimos(Acresc)
 
-	MsgBox(" 'Acréscimos' " & Chr(13) + Chr(10) & "Status: " & Status)
+	MsgBox(" 'Acréscimos' " & vbCrLf & "Status: " & Status)
 	' The value is listed whatever Status returns, so a failed call shows only the spaces.
 	Form1.List1.Items.Add("Acréscimo: " & Acresc)
 	End Function
@@ -21,7 +21,7 @@ Module Module10
 		Desc = Space(14)
 		Status = ECF_Descontos(Desc)
 
-		MsgBox(" 'Descontos' " & Chr(13) + Chr(10) & "Status: " & Status)
+		MsgBox(" 'Descontos' " & vbCrLf & "Status: " & Status)
 		Form1.List1.Items.Add("Desconto: " & Desc)
 	End Function
 
@@ -39,7 +39,7 @@ Module Module10
         'para cartão use , o relatório das forma de pagamento lhe apresenta os cartões que estão programados.
 
 		Status = ECF_ValorFormaPagamentoMFD(FormaPag, VlrFormaPag)
-		MsgBox(" 'Forma e Valor de Pagamento' " & Chr(13) + Chr(10) & "Status: " & Status)
+		MsgBox(" 'Forma e Valor de Pagamento' " & vbCrLf & "Status: " & Status)
 		Form1.List1.Items.Add("Valor de Pagamento (" & FormaPag & ") : " & VlrFormaPag)
 	End Function
 
@@ -54,7 +54,7 @@ Module Module10
 		VlrTotal = Space(14)
 
 		Status = ECF_ValorTotalizadorNaoFiscalMFD(Totalizador, VlrTotal)
-		MsgBox(" 'Totalizador e Valor' " & Chr(13) + Chr(10) & "Status: " & Status)
+		MsgBox(" 'Totalizador e Valor' " & vbCrLf & "Status: " & Status)
         Form1.List1.Items.Add("Valor do Totalizador (" & Totalizador & ") : " & VlrTotal)
 	End Function
 	
@@ -66,7 +66,7 @@ Module Module10
 		' buffer is so much larger than the single-value ones.
 		RecNaoFiscal = Space(1019)
 		Status = ECF_VerificaRecebimentoNaoFiscalMFD(RecNaoFiscal)
-		MsgBox(" 'Verificar Recebimentos' " & Chr(13) + Chr(10) & "Status: " & Status)
+		MsgBox(" 'Verificar Recebimentos' " & vbCrLf & "Status: " & Status)
 
 		Dim Aux As Integer
 		Dim TempPos As Integer
@@ -99,7 +99,7 @@ Module Module10
 		Dim Cancel As String
 		Cancel = Space(14)
 		Status = ECF_Cancelamentos(Cancel)	
-		MsgBox(" 'Cancelamentos' " & Chr(13) + Chr(10) & "Status: " & Status)
+		MsgBox(" 'Cancelamentos' " & vbCrLf & "Status: " & Status)
 		Form1.List1.Items.Add("Cancelamentos: " & Cancel)
 	End Function
 	Private Declare Function ECF_GrandeTotal Lib "CONVECF.DLL" (ByVal GT As String) As Integer
@@ -109,7 +109,7 @@ Module Module10
 		' The grand total gets 18 characters, while the other single totals get 14.
 		GT = Space(18)
 		Status = ECF_GrandeTotal(GT)
-		MsgBox(" 'Grande Total' " & Chr(13) + Chr(10) & "Status: " & Status)
+		MsgBox(" 'Grande Total' " & vbCrLf & "Status: " & Status)
 		Form1.List1.Items.Add("GT: " & GT)
 	End Function
 
@@ -121,7 +121,7 @@ Module Module10
         '40 Totalizadores Parciais (32 de 2 bytes de tributação + 8 de 3 bytes de não tributação de cada cupom).
 
 		Status = ECF_VerificaTotalizadoresParciaisMFD(TotPar)
-		MsgBox(" 'Verificar Totalizadores Parciais' " & Chr(13) + Chr(10) & "Status: " & Status)
+		MsgBox(" 'Verificar Totalizadores Parciais' " & vbCrLf & "Status: " & Status)
 
 		Dim Aux As Integer
 		Dim TempPos As Integer

@@ -8,7 +8,7 @@ Module Module8
 	' before the call.
 	Aliq = Space(79)
 	Status = ECF_RetornoAliquotas(Aliq)
-	MsgBox(" 'Aliquotas' " & Chr(13) + Chr(10) & "Status: " & Status)
+	MsgBox(" 'Aliquotas' " & vbCrLf & "Status: " & Status)
 
 		Dim i As Integer
 		Dim TempPos As Integer
@@ -46,7 +46,7 @@ Module Module8
 		Dim TotNF As String
 		TotNF = Space(599)
 		Status = ECF_VerificaTotalizadoresNaoFiscaisMFD(TotNF)	
-		MsgBox(" 'Totalizadores Não-Fiscais' " & Chr(13) + Chr(10) & "Status: " & Status)
+		MsgBox(" 'Totalizadores Não-Fiscais' " & vbCrLf & "Status: " & Status)
 
 		Dim Aux As Integer
 		Dim TempPos As Integer
