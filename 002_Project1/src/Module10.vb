@@ -29,8 +29,6 @@ Module Module10
 	Public Function ValorFormaPagamento()
 		Dim Status
 		Dim FormaPag As String
-		FormaPag = Space(15)
-		' This replaces the 15 spaces above, so exactly "Dinheiro" is sent, without padding.
 		FormaPag = "Dinheiro"
 		Dim VlrFormaPag As String
 		VlrFormaPag = Space(14)
@@ -47,8 +45,6 @@ Module Module10
 	Public Function ValorTotalizadorNaoFiscal()
 		Dim Status
 		Dim Totalizador As String
-		Totalizador = Space(13)
-		' The name "Suprimento" replaces the padded string and is sent as it is.
 		Totalizador = "Suprimento"
 		Dim VlrTotal As String
 		VlrTotal = Space(14)

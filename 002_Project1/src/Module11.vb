@@ -36,7 +36,7 @@ Module Module11
     Private Declare Function ECF_NumeroReducoes Lib "CONVECF.DLL" (ByVal CRZ As String) As Integer
 
     Function NumIntervencoes()
-        Dim Intervencoes, st As String
+        Dim Intervencoes As String
         Dim Stts
 
         ' Space(4) sets up a four-character reply buffer. Characters the call leaves untouched
@@ -52,7 +52,7 @@ Module Module11
 
     Function NumCupomFiscal()
 
-        Dim Cupons, st As String
+        Dim Cupons As String
         Dim Stts
 
         ' This counter gets a six-character buffer, not four.
@@ -65,7 +65,7 @@ Module Module11
 
     Function NumCuponsCancelados()
 
-        Dim Cancelados, st As String
+        Dim Cancelados As String
         Dim Stts
 
         Cancelados = Space(4)
@@ -77,7 +77,7 @@ Module Module11
 
     Function OperacoesNaoFiscais()
 
-        Dim ComNFs, st As String
+        Dim ComNFs As String
         Dim Stts
 
         ComNFs = Space(6)
@@ -88,10 +88,9 @@ Module Module11
     End Function
 
     Function ContTotalizadoresNaoFiscais()
-        Dim Status
-        Dim Stts As Object, TComNaoFiscais As String
+        Dim Stts As Object
         Dim TComNFs As String
-        Dim Cont1, Pos1, Pos2
+        Dim Cont1, Pos1, Campo
         ' The reply is a comma-separated list of counters, read from a 149-character buffer.
         TComNFs = Space(149)
         Stts = ECF_ContadoresTotalizadoresNaoFiscaisMFD(TComNFs)
@@ -108,13 +107,13 @@ Module Module11
             Pos1 = InStr(1, TComNFs, ",")
 
             If Pos1 > 0 Then
-                Pos2 = Left(TComNFs, Pos1 - 1)
+                Campo = Left(TComNFs, Pos1 - 1)
                 ' Cutting off the field and its comma lets the next InStr find the following
                 ' separator.
                 TComNFs = Right(TComNFs, Len(TComNFs) - Pos1)
                 ' Right("0" & Cont1, 2) pads the index to two digits, so 1 gives "01" and 12 gives
                 ' "12".
-                Form1.List1.Items.Add("    " & Right("0" & Cont1, 2) & ": " & Pos2)
+                Form1.List1.Items.Add("    " & Right("0" & Cont1, 2) & ": " & Campo)
                 Cont1 = Cont1 + 1
             End If
         Loop
@@ -125,9 +124,8 @@ Module Module11
     End Function
 
     Function RGerencial()
-        Dim Status
         Dim Stts As Object, RGer As String
-        Dim Cont1, Pos1, Pos2
+        Dim Cont1, Pos1, Campo
         ' This uses the same comma splitting as ContTotalizadoresNaoFiscais, over a 659-character
         ' buffer.
         RGer = Space(659)
@@ -143,9 +141,9 @@ Module Module11
             Pos1 = InStr(1, RGer, ",")
 
             If Pos1 > 0 Then
-                Pos2 = Left(RGer, Pos1 - 1)
+                Campo = Left(RGer, Pos1 - 1)
                 RGer = Right(RGer, Len(RGer) - Pos1)
-                Form1.List1.Items.Add("    " & Right("0" & Cont1, 2) & ": " & Pos2)
+                Form1.List1.Items.Add("    " & Right("0" & Cont1, 2) & ": " & Campo)
                 Cont1 = Cont1 + 1
             End If
         Loop
@@ -156,7 +154,7 @@ Module Module11
 
     Function NumComprovantesCredito()
 
-        Dim Comprov, Comp, st As String
+        Dim Comp As String
         Dim Stts
 
         Comp = Space(4)
@@ -168,7 +166,7 @@ Module Module11
 
     Function OperacoesNFCanceladas()
 
-        Dim CanceladosNFs, Status As String
+        Dim CanceladosNFs As String
         Dim Stts
 
         CanceladosNFs = Space(4)
@@ -180,7 +178,7 @@ Module Module11
 
     Function ContadorMFD()
 
-        Dim ContMFD, Status As String
+        Dim ContMFD As String
         Dim Stts
 
         ContMFD = Space(6)
@@ -192,7 +190,7 @@ Module Module11
 
     Function ContadorRG()
 
-        Dim GerRel, Status As String
+        Dim GerRel As String
         Dim Stts
 
         GerRel = Space(6)
@@ -204,7 +202,7 @@ Module Module11
 
     Function ContadorRZ()
 
-        Dim ReducaoZ, Status As String
+        Dim ReducaoZ As String
         Dim Stts
 
         ReducaoZ = Space(4)

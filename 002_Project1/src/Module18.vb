@@ -12,8 +12,7 @@ Module Module18
 		' Clearing first leaves only this run's three statuses listed.
 		Form1.List1.Items.Clear()
 
-        Dim Titulo As Object = Space(2)
-        Titulo = "01"
+        Dim Titulo As String = "01"
         Dim Retorno_Funcao As Object
         Dim Texto_Relatorio As String
 		' Steps run open, send, close in that order. Each status is only listed, so later calls
@@ -21,7 +20,6 @@ Module Module18
 		Retorno_Funcao = ECF_AbreRelatorioGerencialMFD(Titulo)
 		Form1.List1.Items.Add(" 'ECF_AbreRelatorioGerencialMFD' - Status: " & Retorno_Funcao)
 		
-		Texto_Relatorio = Space(618)
 		' The total is fixed text: 1234,56 + 1122,33 = 2356,89, so changing either sale needs it
 		' edited too. Today prints in the current culture's date format.
 		Texto_Relatorio = Chr(16) & "B" & Chr(16) & "E" & Chr(16) & "B" & "REL.GERENCIAL" & Chr(16) & "N" & vbCrLf & _

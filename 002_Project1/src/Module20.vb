@@ -45,7 +45,7 @@ Module Module20
 
     Function CupomNaoFiscalSaidaDeCaixa()
         Form1.List1.Items.Clear()
-        Dim Indice, Vlrecebido, FPag, Nome, Cnpj, End_, Mensagem As String
+        Dim Vlrecebido, FPag, Nome, Cnpj, End_, Mensagem As String
         Dim Stts
         Cnpj = "11.111.111/1111-11" 'Endereco tambem
         Nome = "Comercial Modelo S/A"
@@ -67,7 +67,7 @@ Module Module20
 
     Function CupomNaoFiscal()
         Form1.List1.Items.Clear()
-        Dim Indice, Vlrecebido, FPag, Nome As String
+        Dim Indice, Vlrecebido, Nome As String
         Dim Cnpj, End_, Mensagem As String
         Dim Stts
         Cnpj = "11.111.111/1111-11" 'Endereco tambem

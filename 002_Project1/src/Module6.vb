@@ -23,8 +23,6 @@ Module Module6
 
     Public Function VersaoFirmwareMFD()
         Dim Retorno
-        Dim Variavel As Integer
-        Variavel = 1
         Dim Firmware As String
         Firmware = Space(6)
         Retorno = ECF_VersaoFirmwareMFD(Firmware)
